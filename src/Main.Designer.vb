@@ -64,6 +64,7 @@ Partial Class Main
         Me.ToolStripLabel3 = New System.Windows.Forms.ToolStripLabel
         Me.ToolStripButtonCargarMalla = New System.Windows.Forms.ToolStripButton
         Me.ToolStripTextBoxIsoperiodos = New System.Windows.Forms.ToolStripTextBox
+        Me.ToolStripButtonSwitch = New System.Windows.Forms.ToolStripButton
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer
@@ -455,7 +456,7 @@ Partial Class Main
         '
         'ToolStrip3
         '
-        Me.ToolStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonCrearMalla, Me.ToolStripSeparator1, Me.ToolStripLabel3, Me.ToolStripButtonCargarMalla, Me.ToolStripTextBoxIsoperiodos})
+        Me.ToolStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonCrearMalla, Me.ToolStripSeparator1, Me.ToolStripLabel3, Me.ToolStripButtonCargarMalla, Me.ToolStripTextBoxIsoperiodos, Me.ToolStripButtonSwitch})
         Me.ToolStrip3.Location = New System.Drawing.Point(0, 20)
         Me.ToolStrip3.Name = "ToolStrip3"
         Me.ToolStrip3.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -498,6 +499,14 @@ Partial Class Main
         '
         Me.ToolStripTextBoxIsoperiodos.Name = "ToolStripTextBoxIsoperiodos"
         Me.ToolStripTextBoxIsoperiodos.Size = New System.Drawing.Size(290, 25)
+        '
+        'ToolStripButtonSwitch
+        '
+        Me.ToolStripButtonSwitch.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonSwitch.Name = "ToolStripButtonSwitch"
+        Me.ToolStripButtonSwitch.Size = New System.Drawing.Size(40, 22)
+        Me.ToolStripButtonSwitch.Text = "Tabla"
+        Me.ToolStripButtonSwitch.ToolTipText = "Alternar entre la imagen y la tabla de valores de la malla"
         '
         'ToolStrip1
         '
@@ -671,4 +680,5 @@ Partial Class Main
     Friend WithEvents ButtonRemFT As System.Windows.Forms.Button
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripButtonSwitch As System.Windows.Forms.ToolStripButton
 End Class
