@@ -32,8 +32,8 @@ Public Class Main
         End With
         StatusLabel.Visible = True
         StatusLabel.Text = "Listando valores de la malla..."
-        For i As Int32 = 0 To MallaPeriodos.Nx
-            For j As Int32 = 0 To MallaPeriodos.Ny
+        For i As Int32 = 1 To MallaPeriodos.Nx
+            For j As Int32 = 1 To MallaPeriodos.Ny
                 Dim z As Double = MallaPeriodos.GetZ(i, j)
                 DataGridViewTs.Rows.Add()
                 ' Columns 0, 1 and 2 are X, Y and Ts, as set up in the designer.
@@ -262,11 +262,11 @@ Public Class Main
             Return -1
         End If
         Dim Ip As System.Drawing.Point = MallaPeriodos.SacaIndices(Ubicacion, WELTEZO.FileTypes.TipoInterpolacion.Vecino)
-        ' Zero-based record number in a row-major layout with a one-based row, e.g. Nx=10 and
-        ' Ip=(3,2) give 13.
-        Renglon = (Ip.Y - 1) * MallaPeriodos.Nx + Ip.X
-        ' Each Ts is stored as a 4-byte Single after the header, so record 13 starts at
-        ' HeaderLength+52.
+        ' Zero-based record number in a row-major layout with one-based indices, e.g. Nx=10 and
+        ' Ip=(3,2) give 12.
+        Renglon = (Ip.Y - 1) * MallaPeriodos.Nx + Ip.X - 1
+        ' Each Ts is stored as a 4-byte Single after the header, so record 12 starts at
+        ' HeaderLength+48.
         Dim ptr As Int32 = ModGRN.HeaderLength + Renglon * 4
         Dim Value As Single
         ' The value is re-read from TsFile on every call, so TsFile must still be the grid that
