@@ -379,9 +379,11 @@ Public Class Main
             ToolStripTextBoxIsoperiodos.Text = OpenFile.FileName
             DibujaPic()
             PropertyGridMalla.SelectedObject = MallaPeriodos
+            DataGridViewTs.Rows.Clear()
+            FillTsList()
         End If
     End Sub
-    Private Sub ToolStripButtonSwitch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButtonSwitch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSwitch.Click
         If PBView Then
             PBView = False
             DataGridViewTs.BringToFront()
