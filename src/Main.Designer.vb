@@ -499,6 +499,8 @@ Partial Class Main
         '
         Me.ToolStripTextBoxIsoperiodos.Name = "ToolStripTextBoxIsoperiodos"
         Me.ToolStripTextBoxIsoperiodos.Size = New System.Drawing.Size(290, 25)
+        'Mono lays a ToolStripTextBox out at its text box's preferred width, which is 0 there
+        Me.ToolStripTextBoxIsoperiodos.TextBox.MinimumSize = New System.Drawing.Size(290, 0)
         '
         'ToolStripButtonSwitch
         '
