@@ -282,6 +282,10 @@ Public Class Main
     End Sub
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.CenterToScreen()
+        ' ZedGraph makes the chart's window before it has a parent, and Mono leaves a hidden control's
+        ' window there when its panel is made: adding the chart again moves it into its panel.
+        Me.SplitContainer2.Panel2.Controls.Remove(GrFT)
+        Me.SplitContainer2.Panel2.Controls.Add(GrFT)
     End Sub
     Private Sub ListBoxFTs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxFTs.SelectedIndexChanged
         'aqui debemos de dibujar la FT que se selecciona
