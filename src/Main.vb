@@ -324,6 +324,8 @@ Public Class Main
         If Me.ListBoxTEst.SelectedIndex = -1 Then Exit Sub
         Me.Periodos.Clear()
         Me.ListBoxTEst.Items.Clear()
+        Me.NumPer = Me.Periodos.Count
+        Me.GroupBoxPer.Text = "T Estruct. (" & Me.NumPer & ")"
         ' FTs cannot be loaded without structural periods.
         Me.GroupBoxFT.Enabled = False
     End Sub
@@ -331,6 +333,8 @@ Public Class Main
         If Me.ListBoxAcel.SelectedIndex = -1 Then Exit Sub
         Me.Acel.Clear()
         Me.ListBoxAcel.Items.Clear()
+        Me.NumAcel = Me.Acel.Count
+        Me.GroupBoxAcel.Text = "Niveles Acel (" & Me.NumAcel & ")"
         ' FTs cannot be loaded without acceleration levels.
         Me.GroupBoxFT.Enabled = False
     End Sub

@@ -18,6 +18,7 @@ Public Class FTTests
         Assert.Equal("T Estruct. (3)", f.GroupBoxPer.Text)
         f.ListBoxTEst.SelectedIndex = 0 : f.ButtonSupPer.PerformClick()
         Assert.Empty(f.ListBoxTEst.Items)
+        Assert.Equal("T Estruct. (0)", f.GroupBoxPer.Text)
         f.Close()
     End Sub
 
@@ -35,6 +36,7 @@ Public Class FTTests
         Assert.Equal("Niveles Acel (2)", f.GroupBoxAcel.Text)
         f.ListBoxAcel.SelectedIndex = 0 : f.ButtonSupAcel.PerformClick()
         Assert.Empty(f.ListBoxAcel.Items)
+        Assert.Equal("Niveles Acel (0)", f.GroupBoxAcel.Text)
         f.Close()
     End Sub
 
