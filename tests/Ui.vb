@@ -118,8 +118,4 @@ Module Ui
         End Using
         Return p
     End Function
-
-    Function Field(Of T)(ByVal f As Main, ByVal name As String) As T
-        Return GetType(Main).GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
-    End Function
 End Module
