@@ -161,57 +161,68 @@ Public Class Main
         'nada mas debemos abrir un cuadro de dialogo
         'y preguntar el nombre y ubicación
         'del archivo a GENERAR
+        ' Each node takes the nearest loaded FT, so there must be one.
+        If Me.ArchFT.Count = 0 Then
+            MsgBox("No hay funciones de transferencia cargadas. No se generó el archivo.", MsgBoxStyle.Critical, "Error")
+            Exit Sub
+        End If
         Dim SvFile As New SaveFileDialog()
         SvFile.Filter = "Función de transferencia (*.ft)|*.ft"
         SvFile.RestoreDirectory = True
-        If SvFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' The inputs stay disabled while DoEvents runs inside the loop, so the lists cannot
-            ' change mid-write. They are re-enabled even if the dialog is cancelled.
-            Me.SplitContainer1.Enabled = False
-            'creamos una matriz T son las frecuencias o periodos de las FT
-            ' A son los niveles de aceleración
+        Try
+            If SvFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' The inputs stay disabled while DoEvents runs inside the loop, so the lists cannot
+                ' change mid-write. They are re-enabled even if the dialog is cancelled or writing fails.
+                Me.SplitContainer1.Enabled = False
+                'creamos una matriz T son las frecuencias o periodos de las FT
+                ' A son los niveles de aceleración
 
-            Dim A(Me.Acel.Count - 1) As Double, T(Me.Periodos.Count - 1) As Double
-            For k As Int32 = 0 To Me.Acel.Count - 1
-                A(k) = Me.Acel(k)
-            Next
-            For k As Int32 = 0 To Me.Periodos.Count - 1
-                T(k) = Me.Periodos(k)
-            Next
-            'filename
-            Dim filename As String = IO.Path.GetDirectoryName(SvFile.FileName) + "\" + IO.Path.GetFileNameWithoutExtension(SvFile.FileName)
-            'abrir el archivo final
-            Dim FTBin As New MallaEfectosSitioSismo
-            FTBin.OpenCreate(filename, 1, A, T)
-            'recorrer los puntos del grid y componer los arreglos con Tsitio 
-            With Me.ProgressBar
-                .Visible = True
-                .Maximum = MallaPeriodos.Nx * MallaPeriodos.Ny
-                .Step = 1
-                .Value = 0
-            End With
-            'seleccionar la FT mas cercana al Ts del modelo sitioroca
-            Me.StatusLabel.Visible = True
-            Me.StatusLabel.Text = "Generando archivo FT binario..."
-            Dim FTWr As FTSitioSismo
-            ' Records are written row by row with i varying fastest, which is the same order
-            ' SacaTsACA uses to index the grid file.
-            For j As Int32 = 1 To MallaPeriodos.Ny
-                For i As Int32 = 1 To MallaPeriodos.Nx
-
-                    Dim PtF As PointType = MallaPeriodos.GetCoordinates(i, j)
-                    FTWr = FTACA(PtF, T, A)
-                    'grabar  registro
-                    FTBin.AddEfectosPunto(FTWr)
-                    Me.ProgressBar.PerformStep()
-                    Application.DoEvents()
+                Dim A(Me.Acel.Count - 1) As Double, T(Me.Periodos.Count - 1) As Double
+                For k As Int32 = 0 To Me.Acel.Count - 1
+                    A(k) = Me.Acel(k)
                 Next
-            Next
-            FTBin.Close()
-        End If
-        Me.SplitContainer1.Enabled = True
-        Me.ProgressBar.Visible = False
-        Me.StatusLabel.Visible = False
+                For k As Int32 = 0 To Me.Periodos.Count - 1
+                    T(k) = Me.Periodos(k)
+                Next
+                'filename
+                Dim filename As String = IO.Path.GetDirectoryName(SvFile.FileName) + "\" + IO.Path.GetFileNameWithoutExtension(SvFile.FileName)
+                'abrir el archivo final
+                Dim FTBin As New MallaEfectosSitioSismo
+                FTBin.OpenCreate(filename, 1, A, T)
+                Try
+                    'recorrer los puntos del grid y componer los arreglos con Tsitio 
+                    With Me.ProgressBar
+                        .Visible = True
+                        .Maximum = MallaPeriodos.Nx * MallaPeriodos.Ny
+                        .Step = 1
+                        .Value = 0
+                    End With
+                    'seleccionar la FT mas cercana al Ts del modelo sitioroca
+                    Me.StatusLabel.Visible = True
+                    Me.StatusLabel.Text = "Generando archivo FT binario..."
+                    Dim FTWr As FTSitioSismo
+                    ' Records are written row by row with i varying fastest, which is the same order
+                    ' SacaTsACA uses to index the grid file.
+                    For j As Int32 = 1 To MallaPeriodos.Ny
+                        For i As Int32 = 1 To MallaPeriodos.Nx
+
+                            Dim PtF As PointType = MallaPeriodos.GetCoordinates(i, j)
+                            FTWr = FTACA(PtF, T, A)
+                            'grabar  registro
+                            FTBin.AddEfectosPunto(FTWr)
+                            Me.ProgressBar.PerformStep()
+                            Application.DoEvents()
+                        Next
+                    Next
+                Finally
+                    FTBin.Close()
+                End Try
+            End If
+        Finally
+            Me.SplitContainer1.Enabled = True
+            Me.ProgressBar.Visible = False
+            Me.StatusLabel.Visible = False
+        End Try
     End Sub
     Public Function FTACA(ByVal Ubicacion As PointType, ByVal Testr() As Double, ByVal Aceleracion() As Double) As FTSitioSismo
         Dim RsT As New FTSitioSismo(1, Aceleracion, Testr)
