@@ -308,9 +308,11 @@ Public Class Main
     End Sub
     Private Sub AddPeriodo(ByVal per As String)
         If per = "" Then Exit Sub
-        Me.ListBoxTEst.Items.Add(per)
         Me.Periodos.Add(CDbl(per))
+        Me.ListBoxTEst.Items.Add(per)
         Me.NumPer = Me.Periodos.Count
+        ' The loaded FTs hold no factors for the new period, so they are to be loaded again.
+        Me.ArchFT.Clear() : Me.ListBoxFTs.Items.Clear()
         Me.TextBoxPerEst.Text = ""
         Me.GroupBoxPer.Text = "T Estruct. (" & Me.NumPer & ")"
         ' Selecting an item raises SelectedIndexChanged, whose handler enables the FT group only
@@ -322,9 +324,11 @@ Public Class Main
     End Sub
     Private Sub AddAcel(ByVal a As String)
         If a = "" Then Exit Sub
-        Me.ListBoxAcel.Items.Add(a)
         Me.Acel.Add(CDbl(a))
+        Me.ListBoxAcel.Items.Add(a)
         Me.NumAcel = Me.Acel.Count
+        ' As in AddPeriodo, the loaded FTs have no factors for the new level.
+        Me.ArchFT.Clear() : Me.ListBoxFTs.Items.Clear()
         Me.TextBoxAcel.Text = ""
         Me.GroupBoxAcel.Text = "Niveles Acel (" & Me.NumAcel & ")"
         ' Same as in AddPeriodo: the selection change re-evaluates whether the FT group is
@@ -337,8 +341,9 @@ Public Class Main
         Me.ListBoxTEst.Items.Clear()
         Me.NumPer = Me.Periodos.Count
         Me.GroupBoxPer.Text = "T Estruct. (" & Me.NumPer & ")"
-        ' FTs cannot be loaded without structural periods.
+        ' FTs cannot be loaded without structural periods, and those loaded were read for the old ones.
         Me.GroupBoxFT.Enabled = False
+        Me.ArchFT.Clear() : Me.ListBoxFTs.Items.Clear()
     End Sub
     Private Sub ButtonSupAcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSupAcel.Click
         If Me.ListBoxAcel.SelectedIndex = -1 Then Exit Sub
@@ -346,8 +351,9 @@ Public Class Main
         Me.ListBoxAcel.Items.Clear()
         Me.NumAcel = Me.Acel.Count
         Me.GroupBoxAcel.Text = "Niveles Acel (" & Me.NumAcel & ")"
-        ' FTs cannot be loaded without acceleration levels.
+        ' FTs cannot be loaded without acceleration levels, and those loaded were read for the old ones.
         Me.GroupBoxFT.Enabled = False
+        Me.ArchFT.Clear() : Me.ListBoxFTs.Items.Clear()
     End Sub
     Private Sub ButtonDelFT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelFT.Click
         If Me.ListBoxFTs.SelectedIndex = -1 Then Exit Sub
@@ -418,6 +424,7 @@ Public Class Main
         Me.ListBoxTEst.Items.RemoveAt(Idx)
         Me.NumPer = Me.Periodos.Count
         Me.GroupBoxPer.Text = "T Estruct. (" & Me.NumPer & ")"
+        QuitaDeFTs(Me.NumAcel, Idx)
     End Sub
     Private Sub ButtonDelAcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelAcel.Click
         If Me.ListBoxAcel.SelectedIndex = -1 Then Exit Sub
@@ -426,6 +433,22 @@ Public Class Main
         Me.ListBoxAcel.Items.RemoveAt(Idx)
         Me.NumAcel = Me.Acel.Count
         Me.GroupBoxAcel.Text = "Niveles Acel (" & Me.NumAcel & ")"
+        QuitaDeFTs(Idx, Me.NumPer)
+    End Sub
+    ''' <summary>
+    ''' Drops level Nivel and period Periodo from the b of every loaded FT, so that b keeps the order
+    ''' and the new counts of Acel and Periodos. An index equal to its new count drops nothing.
+    ''' </summary>
+    Private Sub QuitaDeFTs(ByVal Nivel As Int32, ByVal Periodo As Int32)
+        For Each nft As FT In Me.ArchFT
+            Dim b(Me.NumAcel - 1, Me.NumPer - 1) As Double
+            For Nax As Int32 = 0 To Me.NumAcel - 1
+                For Np As Int32 = 0 To Me.NumPer - 1
+                    b(Nax, Np) = nft.b(If(Nax < Nivel, Nax, Nax + 1), If(Np < Periodo, Np, Np + 1))
+                Next
+            Next
+            nft.b = b
+        Next
     End Sub
     Private Sub ButtonRemFT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRemFT.Click
         If Me.ListBoxFTs.SelectedIndex = -1 Then Exit Sub

@@ -8,6 +8,8 @@ Public Class FTTests
         Dim dir As String = NewFolder()
         Dim f As Main = OpenMain()
         f.TextBoxPerEst.Text = "0.5" : f.ButtonAddPerEst.PerformClick()
+        ' A period that is no number is refused, and not listed.
+        f.TextBoxPerEst.Text = "x" : Assert.Throws(Of InvalidCastException)(AddressOf f.ButtonAddPerEst.PerformClick)
         f.TextBoxPerEst.Text = "1.5" : PressEnter(f.TextBoxPerEst)
         f.ButtonAddPerEst.PerformClick()
         Answering(AddressOf f.ButtonLoadPerFile.PerformClick, ChooseFile(WriteText(dir, "periodos.dat", "2", "3")))
@@ -27,6 +29,7 @@ Public Class FTTests
         Dim dir As String = NewFolder()
         Dim f As Main = OpenMain()
         f.TextBoxAcel.Text = "0.1" : f.ButtonAddAcel.PerformClick()
+        f.TextBoxAcel.Text = "x" : Assert.Throws(Of InvalidCastException)(AddressOf f.ButtonAddAcel.PerformClick)
         f.TextBoxAcel.Text = "0.2" : PressEnter(f.TextBoxAcel)
         f.ButtonAddAcel.PerformClick()
         Answering(AddressOf f.ButtonLoadAcelFile.PerformClick, ChooseFile(WriteText(dir, "acel.dat", "0.3")))
@@ -111,6 +114,19 @@ Public Class FTTests
             Next
             Assert.Equal(r.BaseStream.Length, r.BaseStream.Position)
         End Using
+        ' Deleting period 0.5 drops its factors from the loaded FTs.
+        f.ListBoxTEst.SelectedIndex = 1 : f.ButtonDelPer.PerformClick()
+        Answering(AddressOf f.ButtonGeneraFT.PerformClick, ChooseFile(Path.Combine(dir, "sin05.ft")))
+        Using r As New BinaryReader(File.OpenRead(Path.Combine(dir, "sin05.ft")))
+            r.BaseStream.Position = 12 + 4 * 8
+            Assert.Equal({1.11F, 1.13F, 1.21F, 1.23F}, Enumerable.Range(0, 4).Select(Function(k) r.ReadSingle()))
+        End Using
+        ' The loaded FTs hold nothing for a new level, so they go; with no FT, nothing is generated.
+        f.TextBoxAcel.Text = "0.3" : f.ButtonAddAcel.PerformClick()
+        Assert.Empty(f.ListBoxFTs.Items)
+        Dim titles As New List(Of String)
+        Answering(AddressOf f.ButtonGeneraFT.PerformClick, Dismiss(titles))
+        Assert.Equal({"Error"}, titles)
         f.Close()
     End Sub
 End Class
