@@ -87,20 +87,23 @@ Public Class Main
         nft.archivo = filename
         'abrimos el archivo
         FileOpen(fn, filename, OpenMode.Input)
-        ' The first line holds Ts in its first comma field. Then comes one line per structural
-        ' period, with one comma-separated value per acceleration level in list order.
-        Dim sptr() As Object = Split(LineInput(fn), ",")
-        nft.Ts = CDbl(sptr(0))
-        ' The shape of b comes from the period and acceleration counts in effect at load time.
-        ' This is why the FT group stays disabled until both lists have entries.
-        nft.b = New Double(Me.NumAcel - 1, NumPer - 1) {}
-        For k As Int32 = 0 To NumPer - 1
-            sptr = Split(LineInput(fn), ",", , CompareMethod.Binary)
-            For Nax As Int32 = 0 To Me.NumAcel - 1
-                nft.b(Nax, k) = CDbl(sptr(Nax))
+        Try
+            ' The first line holds Ts in its first comma field. Then comes one line per structural
+            ' period, with one comma-separated value per acceleration level in list order.
+            Dim sptr() As Object = Split(LineInput(fn), ",")
+            nft.Ts = CDbl(sptr(0))
+            ' The shape of b comes from the period and acceleration counts in effect at load time.
+            ' This is why the FT group stays disabled until both lists have entries.
+            nft.b = New Double(Me.NumAcel - 1, NumPer - 1) {}
+            For k As Int32 = 0 To NumPer - 1
+                sptr = Split(LineInput(fn), ",", , CompareMethod.Binary)
+                For Nax As Int32 = 0 To Me.NumAcel - 1
+                    nft.b(Nax, k) = CDbl(sptr(Nax))
+                Next
             Next
-        Next
-        FileClose()
+        Finally
+            FileClose()
+        End Try
         Return nft
     End Function
     Private Sub DibujaFT(ByVal FTindex As Int32)
@@ -367,13 +370,16 @@ Public Class Main
         If df.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim fn As Int32 = FreeFile()
             FileOpen(fn, df.FileName, OpenMode.Input)
-            Dim per As Double = 0
+            Dim per As String = ""
             ' One period per line, each passed through AddPeriodo.
-            While Not EOF(fn)
-                per = LineInput(fn)
-                AddPeriodo(per)
-            End While
-            FileClose()
+            Try
+                While Not EOF(fn)
+                    per = LineInput(fn)
+                    AddPeriodo(per)
+                End While
+            Finally
+                FileClose()
+            End Try
         End If
     End Sub
     Private Sub ButtonLoadAcelFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonLoadAcelFile.Click
@@ -383,13 +389,16 @@ Public Class Main
         If df.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim fn As Int32 = FreeFile()
             FileOpen(fn, df.FileName, OpenMode.Input)
-            Dim acel As Double = 0
+            Dim acel As String = ""
             ' One acceleration level per line, each passed through AddAcel.
-            While Not EOF(fn)
-                acel = LineInput(fn)
-                AddAcel(acel)
-            End While
-            FileClose()
+            Try
+                While Not EOF(fn)
+                    acel = LineInput(fn)
+                    AddAcel(acel)
+                End While
+            Finally
+                FileClose()
+            End Try
         End If
     End Sub
     Private Sub ToolStripButtonCargarMalla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonCargarMalla.Click
