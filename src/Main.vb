@@ -147,8 +147,7 @@ Public Class Main
         TextBoxTs.Text = CStr(nft.Ts)
     End Sub
     Private Function SetColor(ByVal idx As Int32) As Drawing.Color
-        ' Only indices 0 to 3 get a named colour. Other indices fall through and return the
-        ' default Color value.
+        ' Indices 0 to 3 get a colour of their own, and the others black.
         Select Case idx
             Case 0
                 Return Color.Gold
@@ -158,6 +157,8 @@ Public Class Main
                 Return Color.Red
             Case 3
                 Return Color.Brown
+            Case Else
+                Return Color.Black
         End Select
     End Function
     Private Sub ButtonGeneraFT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGeneraFT.Click
