@@ -1,5 +1,4 @@
 ' Stand-in for the outside library Crisis.Graph2, which cannot be had: only what SiteEffects calls.
-Imports System.Windows.Forms
 Imports WELTEZO.FileTypes
 Imports Crisis.Geometry
 
