@@ -109,10 +109,10 @@ Public Class Main
     Private Sub DibujaFT(ByVal FTindex As Int32)
         Dim nft As FT = Me.ArchFT(FTindex)
         GrFT.Visible = True
+        Dim X() As Double
         Dim Y() As Double
-        Dim ys() As Double
-        ReDim ys(NumPer - 1)
         ReDim Y(NumPer - 1)
+        ReDim X(NumPer - 1)
         If IsNothing(nft.b) Then
             Exit Sub
         End If
@@ -136,11 +136,11 @@ Public Class Main
         'una curva por cada nivel de aceleración en roca
         For Nax As Int32 = 0 To NumAcel - 1
             For Np As Int32 = 0 To NumPer - 1
-                ys(Np) = nft.b(Nax, Np)
+                Y(Np) = nft.b(Nax, Np)
                 ' The periods are the X axis and the amplification factors the Y axis.
-                Y(Np) = Periodos(Np)
+                X(Np) = Periodos(Np)
             Next
-            GrFT.GraphPane.AddCurve("Amax Roca " + Me.Acel(Nax).ToString, Y, ys, SetColor(Nax), ZedGraph.SymbolType.Square)
+            GrFT.GraphPane.AddCurve("Amax Roca " + Me.Acel(Nax).ToString, X, Y, SetColor(Nax), ZedGraph.SymbolType.Square)
         Next
         GrFT.GraphPane.AxisChange()
         GrFT.Refresh()
@@ -538,11 +538,11 @@ Public Class Main
                 j += 1
             Next
         Next
-        Dim OpenFile As New SaveFileDialog()
-        OpenFile.Filter = "Malla de Surfer (*.grd)|*.grd"
-        OpenFile.RestoreDirectory = True
-        If OpenFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            md.WriteGRNToFile(OpenFile.FileName)
+        Dim SvFile As New SaveFileDialog()
+        SvFile.Filter = "Malla de Surfer (*.grd)|*.grd"
+        SvFile.RestoreDirectory = True
+        If SvFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+            md.WriteGRNToFile(SvFile.FileName)
         End If
     End Sub
     Private Function Max(ByVal v() As Double) As Double
