@@ -36,11 +36,10 @@ Public Class Main
             For j As Int32 = 1 To MallaPeriodos.Ny
                 Dim z As Double = MallaPeriodos.GetZ(i, j)
                 DataGridViewTs.Rows.Add()
-                ' Columns 0, 1 and 2 are X, Y and Ts, as set up in the designer.
-                DataGridViewTs(2, DataGridViewTs.Rows.Count - 1).Value = Math.Round(z, 2)
+                DataGridViewTs(TVal.Index, DataGridViewTs.Rows.Count - 1).Value = Math.Round(z, 2)
                 Dim Coord As PointType = MallaPeriodos.GetCoordinates(i, j)
-                DataGridViewTs(1, DataGridViewTs.Rows.Count - 1).Value = Math.Round(Coord.y, 4)
-                DataGridViewTs(0, DataGridViewTs.Rows.Count - 1).Value = Math.Round(Coord.x, 4)
+                DataGridViewTs(YVal.Index, DataGridViewTs.Rows.Count - 1).Value = Math.Round(Coord.y, 4)
+                DataGridViewTs(XVal.Index, DataGridViewTs.Rows.Count - 1).Value = Math.Round(Coord.x, 4)
                 ProgressBar.PerformStep()
                 Application.DoEvents()
             Next
