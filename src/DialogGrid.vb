@@ -10,13 +10,13 @@ Public Class DialogGrid
 
             ' The IsNumeric check above keeps this implicit text-to-Double conversion from
             ' throwing.
-            Nx = (TextBoxNx.Text)
+            Nx = TextBoxNx.Text
         End If
         If TextBoxNy.Text = "" Or Not IsNumeric(TextBoxNy.Text) Then
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Else
 
-            Ny = (TextBoxNy.Text)
+            Ny = TextBoxNy.Text
         End If
         Me.Close()
     End Sub

@@ -203,16 +203,14 @@ Public Class Main
                     'seleccionar la FT mas cercana al Ts del modelo sitioroca
                     Me.StatusLabel.Visible = True
                     Me.StatusLabel.Text = "Generando archivo FT binario..."
-                    Dim FTWr As FTSitioSismo
                     ' Records are written row by row with i varying fastest, which is the same order
                     ' SacaTsACA uses to index the grid file.
                     For j As Int32 = 1 To MallaPeriodos.Ny
                         For i As Int32 = 1 To MallaPeriodos.Nx
 
                             Dim PtF As PointType = MallaPeriodos.GetCoordinates(i, j)
-                            FTWr = FTACA(PtF, T, A)
                             'grabar  registro
-                            FTBin.AddEfectosPunto(FTWr)
+                            FTBin.AddEfectosPunto(FTACA(PtF, T, A))
                             Me.ProgressBar.PerformStep()
                             Application.DoEvents()
                         Next
@@ -370,12 +368,10 @@ Public Class Main
         If df.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim fn As Int32 = FreeFile()
             FileOpen(fn, df.FileName, OpenMode.Input)
-            Dim per As String = ""
             ' One period per line, each passed through AddPeriodo.
             Try
                 While Not EOF(fn)
-                    per = LineInput(fn)
-                    AddPeriodo(per)
+                    AddPeriodo(LineInput(fn))
                 End While
             Finally
                 FileClose()
@@ -389,12 +385,10 @@ Public Class Main
         If df.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim fn As Int32 = FreeFile()
             FileOpen(fn, df.FileName, OpenMode.Input)
-            Dim acel As String = ""
             ' One acceleration level per line, each passed through AddAcel.
             Try
                 While Not EOF(fn)
-                    acel = LineInput(fn)
-                    AddAcel(acel)
+                    AddAcel(LineInput(fn))
                 End While
             Finally
                 FileClose()
