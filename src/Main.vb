@@ -89,15 +89,15 @@ Public Class Main
         Try
             ' The first line holds Ts in its first comma field. Then comes one line per structural
             ' period, with one comma-separated value per acceleration level in list order.
-            Dim sptr() As Object = Split(LineInput(fn), ",")
-            nft.Ts = CDbl(sptr(0))
+            Dim Fields() As String = Split(LineInput(fn), ",")
+            nft.Ts = CDbl(Fields(0))
             ' The shape of b comes from the period and acceleration counts in effect at load time.
             ' This is why the FT group stays disabled until both lists have entries.
             nft.b = New Double(Me.NumAcel - 1, NumPer - 1) {}
             For k As Int32 = 0 To NumPer - 1
-                sptr = Split(LineInput(fn), ",", , CompareMethod.Binary)
+                Fields = Split(LineInput(fn), ",")
                 For Nax As Int32 = 0 To Me.NumAcel - 1
-                    nft.b(Nax, k) = CDbl(sptr(Nax))
+                    nft.b(Nax, k) = CDbl(Fields(Nax))
                 Next
             Next
         Finally
@@ -502,7 +502,7 @@ Public Class Main
                 Dim n As Int32 = CDbl(LineInput(fn)) - 1
                 ReDim X(n) : ReDim Y(n) : ReDim Z(n)
                 For i As Int32 = 0 To UBound(X)
-                    Dim Fields() As Object = Split(LineInput(fn), ",")
+                    Dim Fields() As String = Split(LineInput(fn), ",")
                     X(i) = CDbl(Fields(0))
                     Y(i) = CDbl(Fields(1))
                     Z(i) = CDbl(Fields(2))
