@@ -472,15 +472,13 @@ Public Class Main
     End Sub
     Private Sub TextBoxAcel_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxAcel.KeyPress
         ' Enter adds the typed value, the same as the add button.
-        If CStr(e.KeyChar) = vbCr Then
+        If e.KeyChar = vbCr Then
             AddAcel(TextBoxAcel.Text)
-            Exit Sub
         End If
     End Sub
     Private Sub TextBoxPerEst_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxPerEst.KeyPress
-        If CStr(e.KeyChar) = vbCr Then
+        If e.KeyChar = vbCr Then
             AddPeriodo(TextBoxPerEst.Text)
-            Exit Sub
         End If
     End Sub
     Private Sub ToolStripButtonCrearMalla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonCrearMalla.Click
